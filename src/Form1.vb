@@ -37,7 +37,7 @@ Public Class Form1
     Public UnLockCode, ClosingCode As String
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim leggi As TextReader = File.OpenText(Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName().CodeBase) & "\settings.txt")
+            Dim leggi As TextReader = File.OpenText(Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location) & "\settings.txt")
             uri = leggi.ReadLine()
 
             If InStr(uri, "?") <> 0 Then
@@ -93,6 +93,7 @@ Public Class Form1
                     p_Control.Visible = False
                     b_Lock.Visible = False
             End Select
+            leggi.Close()
         Catch ex As Exception
             ' Any failure above ends here, such as a missing file or a URL that New Uri rejects.
             ' Errore is set first so the Closing handler does not ask for confirmation.
