@@ -1,23 +1,13 @@
 Public Class StartTests
-    <Fact>
-    Public Sub FullscreenShowsKeypadAndLockAndAddsHostName()
-        Dim form As Form1 = Kiosk.Start("http://localhost:8080/MT_Portable.aspx", "f", "1234", "9876")
+    <Theory>
+    <InlineData("http://localhost:8080/MT_Portable.aspx", "f", True, "?")>
+    <InlineData("http://localhost:8080/MT_Portable.aspx?id=1", "p", False, "&")>
+    Public Sub LayoutSetsKeypadAndLockAndAddsHostName(ByVal url As String, ByVal letter As String, ByVal keypad As Boolean, ByVal separator As String)
+        Dim form As Form1 = Kiosk.Start(url, letter, "1234", "9876")
         Try
-            Assert.True(form.p_Control.Visible)
-            Assert.True(form.b_Lock.Visible)
-            Assert.Equal("http://localhost:8080/MT_Portable.aspx?HN=" & Dns.GetHostName, form.uri)
-        Finally
-            Kiosk.Quit(form)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub PortableHidesKeypadAndLockAndAppendsHostNameToQuery()
-        Dim form As Form1 = Kiosk.Start("http://localhost:8080/MT_Portable.aspx?id=1", "p")
-        Try
-            Assert.False(form.p_Control.Visible)
-            Assert.False(form.b_Lock.Visible)
-            Assert.Equal("http://localhost:8080/MT_Portable.aspx?id=1&HN=" & Dns.GetHostName, form.uri)
+            Assert.Equal(keypad, form.p_Control.Visible)
+            Assert.Equal(keypad, form.b_Lock.Visible)
+            Assert.Equal(url & separator & "HN=" & Dns.GetHostName, form.uri)
         Finally
             Kiosk.Quit(form)
         End Try
