@@ -264,6 +264,8 @@ Public Class Form1
                     StatusCodeValue = WEx.Status  'z.B.: NAME_RESOLUTION_FAILURE
                 End If
 
+                ' A 4xx or 5xx reply comes in WEx.Response and holds its connection until closed.
+                If WEx.Response IsNot Nothing Then WEx.Response.Close()
                 HttpWRS = Nothing
                 OK = False
 
@@ -320,6 +322,7 @@ Public Class Form1
 
                 Catch ex As Exception
                     PageHTML = ""
+                    StatusCodeValue = -1
                 Finally
                     'Schließe immer die WebReponse
                     HttpWRS.Close()
@@ -429,9 +432,10 @@ Public Class Form1
                 Case WebExceptionStatus.ConnectFailure, WebExceptionStatus.SendFailure, _
                      WebExceptionStatus.PipelineFailure, WebExceptionStatus.RequestCanceled, _
                      WebExceptionStatus.SecureChannelFailure, WebExceptionStatus.KeepAliveFailure, _
-                     WebExceptionStatus.Pending
-                    'alle Status-Werte die unverändert bleiben
-                    Return WebExceptionStatusValue
+                     WebExceptionStatus.Pending, WebExceptionStatus.ReceiveFailure
+                    ' Status values without an HTTP_STATUS member; the raw numbers 2 to 4 would
+                    ' read as the local codes.
+                    Return HTTP_STATUS.NOT_SUPPORTED
                 Case Else
                     Return WebExceptionStatusValue
 
@@ -554,6 +558,8 @@ Public Class Form1
                     StatusCodeValue = WEx.Status  'z.B.: NAME_RESOLUTION_FAILURE
                 End If
 
+                ' A 4xx or 5xx reply comes in WEx.Response and holds its connection until closed.
+                If WEx.Response IsNot Nothing Then WEx.Response.Close()
                 HttpWRS = Nothing
                 OK = False
 
