@@ -304,7 +304,6 @@ Public Class Form1
 
                         If Not Reader.BaseStream Is Nothing Then
                             CharSet = HttpWRS.CharacterSet
-                            Dim GG As String = HttpWRS.ToString
                             'Der Live Stream wird in den Reader geladen
                             'und hier dann ins PageHTML ausgelesen, ggf. kann man auch 
                             'mittels Reader.BaseStream.Position den Pointer beeinflussen
