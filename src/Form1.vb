@@ -229,7 +229,7 @@ Public Class Form1
 
         Dim HttpWRQ As System.Net.HttpWebRequest
         Dim HttpWRS As System.Net.HttpWebResponse = Nothing
-        Dim StatusCodeValue As Integer = -1
+        Dim StatusCodeValue As Integer = HTTP_STATUS.NOT_SUPPORTED
         Dim Stream As Stream
         Dim Reader As StreamReader
 
@@ -245,7 +245,7 @@ Public Class Form1
             'URL-Formatfehler
             HttpWRQ = Nothing
             OK = False
-            StatusCodeValue = -2
+            StatusCodeValue = HTTP_STATUS.FAILED
             Exit Sub
         End Try
 
@@ -273,7 +273,7 @@ Public Class Form1
                 If (HttpWRS IsNot Nothing) Then
                     StatusCodeValue = HttpWRS.StatusCode
                 Else
-                    StatusCodeValue = -1
+                    StatusCodeValue = HTTP_STATUS.NOT_SUPPORTED
                 End If
                 HttpWRS = Nothing
                 OK = False
@@ -312,16 +312,16 @@ Public Class Form1
 
                         Else
                             PageHTML = ""
-                            StatusCodeValue = -1
+                            StatusCodeValue = HTTP_STATUS.NOT_SUPPORTED
                         End If
                     Else
                         PageHTML = ""
-                        StatusCodeValue = -1
+                        StatusCodeValue = HTTP_STATUS.NOT_SUPPORTED
                     End If
 
                 Catch ex As Exception
                     PageHTML = ""
-                    StatusCodeValue = -1
+                    StatusCodeValue = HTTP_STATUS.NOT_SUPPORTED
                 Finally
                     'Schließe immer die WebReponse
                     HttpWRS.Close()
@@ -524,7 +524,7 @@ Public Class Form1
 
         Dim HttpWRQ As System.Net.HttpWebRequest
         Dim HttpWRS As System.Net.HttpWebResponse = Nothing
-        Dim StatusCodeValue As Integer = -1
+        Dim StatusCodeValue As Integer = HTTP_STATUS.NOT_SUPPORTED
 
         CharSet = ""
         Dim OK As Boolean = True
@@ -536,7 +536,7 @@ Public Class Form1
             'URL-Formatfehler
             HttpWRQ = Nothing
             OK = False
-            StatusCodeValue = -2
+            StatusCodeValue = HTTP_STATUS.FAILED
             ' On a URL that cannot be turned into a request, the sub leaves here and the caller
             ' gets the NOT_SUPPORTED set above.
             Exit Sub
@@ -566,7 +566,7 @@ Public Class Form1
                 If (HttpWRS IsNot Nothing) Then
                     StatusCodeValue = HttpWRS.StatusCode
                 Else
-                    StatusCodeValue = -1
+                    StatusCodeValue = HTTP_STATUS.NOT_SUPPORTED
                 End If
                 HttpWRS = Nothing
                 OK = False
