@@ -289,11 +289,11 @@ Public Class Form1
 
                     If Stream IsNot Stream.Null Then
                         'Encoding der WebResponse prüfen...!
-                        Dim esc As String = (HttpWRS.CharacterSet.ToUpper.Trim())
+                        Dim CharSetName As String = HttpWRS.CharacterSet.ToUpper.Trim()
                         ' Only a character set named UTF-8 (any case, trimmed) is decoded as
                         ' UTF-8. Every other name, ISO-8859-1 included, uses Encoding.Default, the
                         ' device's ANSI code page.
-                        Select Case esc
+                        Select Case CharSetName
                             Case "UTF-8"
                                 Reader = New StreamReader(Stream, System.Text.Encoding.UTF8)
 
