@@ -41,9 +41,9 @@ Public Class Form1
             uri = leggi.ReadLine()
 
             If InStr(uri, "?") <> 0 Then
-                uri = uri & "&HN=" & DNS.GetHostName
+                uri = uri & "&HN=" & Dns.GetHostName
             Else
-                uri = uri & "?HN=" & DNS.GetHostName
+                uri = uri & "?HN=" & Dns.GetHostName
             End If
             WebBrowser1.Url = New Uri(uri)
             ' Abort is only set by the Abort choice in WebBrowser1_Navigating. It is read right
