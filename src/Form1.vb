@@ -1,10 +1,5 @@
-Imports System.Threading.Thread
 Imports System.Net
 Imports System.IO
-Imports System.Text
-Imports Microsoft.WindowsCE.Forms
-Imports System.Reflection
-Imports System.Drawing.Text
 Public Class Form1
 
     ''' <summary>
